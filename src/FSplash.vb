@@ -1,0 +1,3 @@
+Public Class FSplash
+
+End Class
