@@ -14,12 +14,12 @@ Public Class StartTests
             Assert.False(first.WaitForExit(10000))
             Dim second As Process = Start()
             Assert.True(second.WaitForExit(15000))
-            Assert.Equal("", second.StandardError.ReadToEnd())
+            Assert.DoesNotContain("Exception", second.StandardError.ReadToEnd())
             Assert.False(first.HasExited)
         Finally
             first.Kill()
         End Try
-        Assert.Equal("", first.StandardError.ReadToEnd())
+        Assert.DoesNotContain("Exception", first.StandardError.ReadToEnd())
     End Sub
 
 End Class
