@@ -84,7 +84,7 @@ Public Class FLogViewer
                 UpdateTxtCRR2008Log()
             End If
         Catch ex As Exception
-            MessageBox.Show("Path not valid (delte text in the textbox and try to search by 'open' button).", "ERROR", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            MessageBox.Show("Path not valid (delte text in the textbox and try to search by 'open' button).", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -121,6 +121,7 @@ Public Class FLogViewer
                 myLogPath = My.Computer.FileSystem.SpecialDirectories.Temp & "\19011973FEDITOR19011973.html"
                 writer = New XmlTextWriter(myLogPath, System.Text.Encoding.UTF8)
                 logTransformer.XslTransform(writer)
+                writer.Close()
                 ' The quotes keep a path with spaces as a single argument for explorer.exe.
                 OpenShell("""" & myLogPath & """", AppWinStyle.NormalFocus, True)
             Else
